@@ -289,7 +289,7 @@ Public Class Form1
         Console.WriteLine("SB.Replace: {0}", sb.ToString)
 
         ' Index 6 of "build 2,31,07" is '2'.
-        Console.WriteLine("Chars at pos 4: {0}", sb.Chars(6).ToString)
+        Console.WriteLine("Chars at pos 6: {0}", sb.Chars(6).ToString)
 
         Dim sb2 As New StringBuilder()
         sb2.Append("build 2,31,07")
