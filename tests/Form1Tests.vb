@@ -52,7 +52,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub CreateStringWithNoIterationsThrowsBeforeTiming()
+    Public Sub CreateStringWithNoIterationsThrowsBeforeClearingResults()
         form.Controls("txtIterations").Text = ""
         form.Controls("lblResults").Text = "earlier result"
         Assert.Throws(Of InvalidCastException)(Sub() Click("btnBuild"))
