@@ -39,9 +39,14 @@ Public Class Form1
         Dim oTimer As New CTimer()
         Dim i, ctr, nLength As Integer
 
-        ' CInt throws on empty or non-numeric text, before anything is timed. A count of zero
-        ' or less skips both loops.
-        ctr = CInt(txtIterations.Text)
+        ' Text that CInt can't read, such as an empty box, is reported in Results and nothing
+        ' is timed. A count of zero or less skips both loops.
+        Try
+            ctr = CInt(txtIterations.Text)
+        Catch ex As Exception
+            lblResults.Text = "Please enter a number of iterations"
+            Exit Sub
+        End Try
         lblResults.Text = ""
         ' Repaints the cleared label now, so the repaint is not counted in the timed section.
         Refresh()

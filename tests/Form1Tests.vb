@@ -52,11 +52,10 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub CreateStringWithNoIterationsThrowsBeforeClearingResults()
+    Public Sub CreateStringWithNoIterationsReportsTheBadInput()
         form.Controls("txtIterations").Text = ""
-        form.Controls("lblResults").Text = "earlier result"
-        Assert.Throws(Of InvalidCastException)(Sub() Click("btnBuild"))
-        Assert.Equal("earlier result", form.Controls("lblResults").Text)
+        Click("btnBuild")
+        Assert.Equal("Please enter a number of iterations", form.Controls("lblResults").Text)
     End Sub
 
     <Fact>
